@@ -213,7 +213,7 @@ Public Class clsCube
     '
     '  This sub creates a way to extract m_sidSide(x) references
     '  without breaching our encapsulation of the side data.
-    Default Public Property Side(ByVal intIndex As Short) As clsSide
+    Default Public Property Item(ByVal intIndex As Short) As clsSide
         Get
             ' The index is not range-checked here. A value outside 0 to Constants.MAX_SIDE_INDEX
             ' raises IndexOutOfRangeException.

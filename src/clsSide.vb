@@ -9,9 +9,9 @@ Option Strict On
 ''' </summary>
 Public Class clsSide
 	'Publically exported properties
-	Public Default Property Square(ByVal intIndex As Short) As clsSquare
+	Public Default Property Item(ByVal intIndex As Short) As clsSquare
 		Get
-			Square = m_squSquare(intIndex)
+			Item = m_squSquare(intIndex)
 		End Get
 		Set(ByVal Value As clsSquare)
 			m_squSquare(intIndex) = Value

@@ -523,6 +523,26 @@ Partial Public Class frmRubiks
     End Sub
 
     ''' <summary>
+    ''' The clicked button's slot in m_ButtonArray is the square, and its Tag the colour index.
+    ''' </summary>
+    Private Sub cmdColorMouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+        Dim frmMyDialog As frmPickColor
+        Dim intColor As Short
+
+        frmMyDialog = New frmPickColor()
+        For intColor = 0 To MAX_COLOR_INDEX
+            frmMyDialog(intColor) = m_lngColor(intColor)
+        Next intColor
+        frmMyDialog.Index = eventSender.Tag
+
+        If frmMyDialog.ShowDialog() = DialogResult.OK Then
+            m_cubRubiks.Item(m_intCurrSide).Item(Array.IndexOf(m_ButtonArray, eventSender)).ColorIndex = frmMyDialog.Index
+            Call RefreshForm()
+        End If
+        frmMyDialog.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' CurrentStep is read before MoveNext because MoveNext advances past that step. The captured
     ''' code is used both for the text and for the move.
     ''' </summary>
@@ -884,6 +904,24 @@ Partial Public Class frmRubiks
             Case BOTTOM_SIDE
                 Call ShowLeftSide()
         End Select
+    End Sub
+
+    Public Sub mnuCubeDefine_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim frmMyDialog As frmDefineColors
+        Dim intColor As Short
+
+        frmMyDialog = New frmDefineColors()
+        For intColor = 0 To MAX_COLOR_INDEX
+            frmMyDialog.Color(intColor) = m_lngColor(intColor)
+        Next intColor
+
+        If frmMyDialog.ShowDialog() = DialogResult.OK Then
+            For intColor = 0 To MAX_COLOR_INDEX
+                m_lngColor(intColor) = frmMyDialog.Color(intColor)
+            Next intColor
+            Call RefreshForm()
+        End If
+        frmMyDialog.Dispose()
     End Sub
 
     ''' <summary>
