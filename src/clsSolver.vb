@@ -711,6 +711,12 @@ Orient_Corners:
             cubTemp(LEFT_SIDE).RotateCounterclockwise()
             AddStep(RIGHT_CLOCKWISE)
             cubTemp(RIGHT_SIDE).RotateClockwise()
+            AddStep(FRONT_CLOCKWISE)
+            cubTemp(FRONT_SIDE).RotateClockwise()
+            AddStep(LEFT_CLOCKWISE)
+            cubTemp(LEFT_SIDE).RotateClockwise()
+            AddStep(RIGHT_COUNTER_CLOCKWISE)
+            cubTemp(RIGHT_SIDE).RotateCounterclockwise()
             AddStep(BOTTOM_DOUBLE_TURN)
             cubTemp(BOTTOM_SIDE).RotateDouble()
 

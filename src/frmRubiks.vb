@@ -198,7 +198,7 @@ Partial Public Class frmRubiks
         If dlgOpen.ShowDialog() = DialogResult.OK Then
             L_strFileToOpen = dlgOpen.FileName
             'Split File located in L_strFileToOpen into file name and folder path
-            L_strFileName = L_strFileToOpen.Substring(L_strFileToOpen.LastIndexOf("\") + 1)
+            L_strFileName = L_strFileToOpen.Substring(L_strFileToOpen.LastIndexOf(System.IO.Path.DirectorySeparatorChar) + 1)
             ' For "C:\Cubes\a.cub", the name is "a.cub" and the index is 14 - 5 - 1 = 8, which
             ' gives the folder "C:\Cubes".
             L_lngBackslashIndex = L_strFileToOpen.Length - L_strFileName.Length - 1
@@ -306,7 +306,7 @@ Partial Public Class frmRubiks
                 L_blnContinue = True
                 L_strFileToSave = dlgSave.FileName
                 'Split File located in L_strFileToOpen into file name and folder path
-                L_strFileName = L_strFileToSave.Substring(L_strFileToSave.LastIndexOf("\") + 1)
+                L_strFileName = L_strFileToSave.Substring(L_strFileToSave.LastIndexOf(System.IO.Path.DirectorySeparatorChar) + 1)
                 L_lngBackslashIndex = L_strFileToSave.Length - L_strFileName.Length - 1
                 m_strOpenSavePath = L_strFileToSave.Substring(0, L_lngBackslashIndex)
             End If
@@ -374,7 +374,7 @@ Partial Public Class frmRubiks
         cmdOneStep.Enabled = False
         cmdStepsToCompletion.Enabled = False
         txtSolution.Enabled = False
-        txtSolution.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483637)
+        txtSolution.BackColor = System.Drawing.SystemColors.InactiveBorder
 
         ' This is a zero-based position among the 11 toolbar buttons, separators included, so 10
         ' is ToolBarButton11, Solve.
@@ -477,7 +477,7 @@ Partial Public Class frmRubiks
         cmdClear.Enabled = True
         fraSolution.Enabled = True 'Note this shows the entire group - not just the text box
         txtSolution.Enabled = True
-        txtSolution.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483643)
+        txtSolution.BackColor = System.Drawing.SystemColors.Window
 
         ToolBar1.Buttons(10).Enabled = False
 
