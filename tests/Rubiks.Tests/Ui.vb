@@ -1,0 +1,154 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program's windows as a user would: each test runs on its own STA thread, and modal
+''' dialogs are answered from a timer while the code under test waits in ShowDialog.
+''' </summary>
+Friend Module Ui
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Sub Run(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        ClearSettings()
+        Dim thread As New Thread(Sub()
+                                     Try
+                                         body()
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                 End Sub)
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.Start()
+        thread.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Deletes what the program keeps in the registry, so each test starts as a first run.</summary>
+    Sub ClearSettings()
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\Ralvivia Solutions", False)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\VB and VBA Program Settings", False)
+    End Sub
+
+    ''' <summary>Creates and shows the main window as Main does.</summary>
+    Function StartMain() As frmRubiks
+        Dim frm As New frmRubiks()
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Private m_intAnswering As Integer
+    Private ReadOnly m_Claimed As New HashSet(Of Form)
+
+    ''' <summary>
+    ''' Runs action; each modal window that opens meanwhile gets the next answer, or is closed when
+    ''' none is left. An Answer called from an answer takes over until it returns. Returns the
+    ''' windows in the order they opened.
+    ''' </summary>
+    Function Answer(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of Form)
+        Dim pending As New Queue(Of Action(Of Form))(answers)
+        Dim seen As New List(Of Form)
+        Dim level As Integer = m_intAnswering + 1
+        Dim failure As Exception = Nothing
+        Dim timer As New System.Windows.Forms.Timer()
+        timer.Interval = 50
+        AddHandler timer.Tick, Sub()
+                                   If level <> m_intAnswering Then Return
+                                   m_Claimed.RemoveWhere(Function(shown) Not shown.Visible)
+                                   For Each frm As Form In Application.OpenForms
+                                       If frm.Modal AndAlso frm.Visible AndAlso m_Claimed.Add(frm) Then
+                                           seen.Add(frm)
+                                           Dim reply As Action(Of Form) = If(pending.Count > 0, pending.Dequeue(), AddressOf Cancel)
+                                           frm.BeginInvoke(New Action(Sub()
+                                                                          Try
+                                                                              reply(frm)
+                                                                          Catch ex As Exception
+                                                                              If failure Is Nothing Then failure = ex
+                                                                              Cancel(frm)
+                                                                          End Try
+                                                                      End Sub))
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        m_intAnswering = level
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+            m_intAnswering = level - 1
+        End Try
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Return seen
+    End Function
+
+    Sub Cancel(ByVal frm As Form)
+        frm.DialogResult = DialogResult.Cancel
+    End Sub
+
+    Sub Ok(ByVal frm As Form)
+        frm.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>The text of a message box (Mono's MessageBoxForm keeps it in msgbox_text).</summary>
+    Function MessageText(ByVal frm As Form) As String
+        Return CStr(Member(frm, "msgbox_text"))
+    End Function
+
+    ''' <summary>Answers a file dialog of Mono by typing the path and pressing Open or Save.</summary>
+    Function ChooseFile(ByVal dialog As FileDialog, ByVal path As String) As Action(Of Form)
+        Return Sub(frm As Form)
+                   CType(Member(dialog, "fileNameComboBox"), ComboBox).Text = path
+                   CType(Member(dialog, "openSaveButton"), Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Raises a control's Click event, as a mouse click does.</summary>
+    Sub Click(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
+    End Sub
+
+    Sub DoubleClick(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(ctl, New Object() {EventArgs.Empty})
+    End Sub
+
+    Sub MouseDown(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(ctl, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+    End Sub
+
+    ''' <summary>Clicks the toolbar button whose image index is given.</summary>
+    Sub Toolbar(ByVal frm As frmRubiks, ByVal imageIndex As Integer)
+        Dim bar As ToolBar = CType(Member(frm, "ToolBar1"), ToolBar)
+        For Each btn As ToolBarButton In bar.Buttons
+            If btn.ImageIndex = imageIndex AndAlso btn.Style = ToolBarButtonStyle.PushButton Then
+                GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(btn)})
+                Return
+            End If
+        Next
+        Throw New ArgumentException("No toolbar button has image " & imageIndex)
+    End Sub
+
+    Function Squares(ByVal frm As frmRubiks) As Button()
+        Return CType(Member(frm, "m_ButtonArray"), Button())
+    End Function
+
+    Function Cube(ByVal frm As frmRubiks) As clsCube
+        Return CType(Member(frm, "m_cubRubiks"), clsCube)
+    End Function
+
+    Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim type As Type = target.GetType()
+        Do While type IsNot Nothing
+            Dim field As FieldInfo = type.GetField(name, Flags Or BindingFlags.DeclaredOnly)
+            If field IsNot Nothing Then Return field.GetValue(target)
+            Dim prop As PropertyInfo = type.GetProperty(name, Flags Or BindingFlags.DeclaredOnly)
+            If prop IsNot Nothing Then Return prop.GetValue(target, Nothing)
+            type = type.BaseType
+        Loop
+        Throw New MissingMemberException(target.GetType().Name, name)
+    End Function
+End Module
