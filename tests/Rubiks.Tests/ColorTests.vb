@@ -70,4 +70,80 @@ Public Class ColorTests
                    frm.Close()
                End Sub)
     End Sub
+
+    ''' <summary>Answers the palette of frmPickColor: a click on colour index, then OK.</summary>
+    Private Shared Function Pick(ByVal index As Short) As Action(Of Form)
+        Return Sub(frm As Form)
+                   Ui.Click(CType(Ui.Member(frm, "_picColor" & index), PictureBox))
+                   CType(Ui.Member(frm, "cmdOK"), Button).PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub ClickingASquareSetsJustThatSquare()
+        Ui.Run(Sub()
+                   Dim frm As frmRubiks = Ui.StartMain()
+                   frm.mnuSideShowTop.PerformClick()
+                   Dim before() As Short = Ui.Layout(Ui.Cube(frm))
+                   Dim index As Short = -1
+                   Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(SOUTHEAST_SQUARE)),
+                             Sub(dlg As Form)
+                                 index = CShort(Ui.Member(dlg, "Index"))
+                                 Pick(COLOR4)(dlg)
+                             End Sub)
+                   Assert.Equal(COLOR1, index)
+                   before(TOP_SIDE * 9 + SOUTHEAST_SQUARE) = COLOR4
+                   Assert.Equal(before, Ui.Layout(Ui.Cube(frm)))
+                   Assert.Equal(ColorTranslator.FromOle(COLOR_VALUE4).ToArgb(), Ui.Squares(frm)(SOUTHEAST_SQUARE).BackColor.ToArgb())
+
+                   Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(NORTH_SQUARE)),
+                             Sub(dlg As Form) Ui.DoubleClick(CType(Ui.Member(dlg, "_picColor" & COLOR6), PictureBox)))
+                   before(TOP_SIDE * 9 + NORTH_SQUARE) = COLOR6
+                   Assert.Equal(before, Ui.Layout(Ui.Cube(frm)))
+
+                   Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(WEST_SQUARE)),
+                             Sub(dlg As Form)
+                                 Ui.Click(CType(Ui.Member(dlg, "_picColor" & COLOR2), PictureBox))
+                                 CType(Ui.Member(dlg, "cmdCancel"), Button).PerformClick()
+                             End Sub)
+                   Assert.Equal(before, Ui.Layout(Ui.Cube(frm)))
+                   frm.Close()
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A real cube's layout, entered square by square, is solved; the same layout with one corner
+    ''' square changed is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub LayoutEnteredBySquaresIsSolvedAndABadCornerIsRefused()
+        Ui.Run(Sub()
+                   Dim real As New clsCube()
+                   real(FRONT_SIDE).RotateClockwise()
+                   real(TOP_SIDE).RotateCounterclockwise()
+                   real(RIGHT_SIDE).RotateDouble()
+                   real(BOTTOM_SIDE).RotateClockwise()
+                   Dim frm As frmRubiks = Ui.StartMain()
+                   For side As Short = 0 To MAX_SIDE_INDEX
+                       Ui.Menu(frm, "mnuSideShow" & Ui.Faces(side)).PerformClick()
+                       For square As Short = 0 To MAX_SQUARE_INDEX
+                           Dim code As Short = real(side)(square).ColorIndex
+                           If Ui.Cube(frm)(side)(square).ColorIndex <> code Then
+                               Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(square)), Pick(code))
+                           End If
+                       Next
+                   Next
+                   Assert.Equal(Ui.Layout(real), Ui.Layout(Ui.Cube(frm)))
+                   Assert.Empty(Ui.Solve(frm))
+                   Ui.StepToEnd(frm)
+                   Assert.True(Ui.Solved(Ui.Cube(frm)))
+
+                   frm.cmdClear.PerformClick()
+                   frm.mnuSideShowFront.PerformClick()
+                   Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(NORTHWEST_SQUARE)), Pick(COLOR4))
+                   Assert.Equal({"Invalid Cube Configuration"}, Ui.Solve(frm))
+                   Assert.True(frm.mnuCubeSolve.Enabled)
+                   frm.Close()
+               End Sub)
+    End Sub
 End Class

@@ -132,6 +132,61 @@ Friend Module Ui
         Throw New ArgumentException("No toolbar button has image " & imageIndex)
     End Sub
 
+    Public ReadOnly Faces() As String = {"Top", "Bottom", "Front", "Back", "Left", "Right"}
+
+    Function Menu(ByVal frm As frmRubiks, ByVal name As String) As MenuItem
+        Return CType(Member(frm, name), MenuItem)
+    End Function
+
+    ''' <summary>Turns sides and the whole cube at random through the Side and Cube menus.</summary>
+    Sub Scramble(ByVal frm As frmRubiks, ByVal seed As Integer, ByVal turns As Integer)
+        Dim rnd As New Random(seed)
+        Dim ways() As String = {"Clockwise", "Counterclockwise", "Twice"}
+        Dim rotations() As String = {"Left", "Right", "Up", "Down"}
+        For i As Integer = 1 To turns
+            If rnd.Next(6) = 0 Then
+                Menu(frm, "mnuCubeRotate" & rotations(rnd.Next(4))).PerformClick()
+            Else
+                Menu(frm, "mnuSideTurn" & Faces(rnd.Next(6)) & ways(rnd.Next(3))).PerformClick()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The colour codes of all squares, side by side.</summary>
+    Function Layout(ByVal cube As clsCube) As Short()
+        Dim codes As New List(Of Short)
+        For side As Short = 0 To MAX_SIDE_INDEX
+            For square As Short = 0 To MAX_SQUARE_INDEX
+                codes.Add(cube(side)(square).ColorIndex)
+            Next
+        Next
+        Return codes.ToArray()
+    End Function
+
+    Function Solved(ByVal cube As clsCube) As Boolean
+        For side As Short = 0 To MAX_SIDE_INDEX
+            For square As Short = 0 To MAX_SQUARE_INDEX
+                If cube(side)(square).ColorIndex <> cube(side)(CENTER_SQUARE).ColorIndex Then Return False
+            Next
+        Next
+        Return True
+    End Function
+
+    ''' <summary>Cube > Solve; returns the texts of the message boxes it showed.</summary>
+    Function Solve(ByVal frm As frmRubiks) As List(Of String)
+        Return Answer(Sub() frm.mnuCubeSolve.PerformClick()).Select(AddressOf MessageText).ToList()
+    End Function
+
+    ''' <summary>Clicks One Step until Steps to Completion is disabled; returns the texts shown.</summary>
+    Function StepToEnd(ByVal frm As frmRubiks) As List(Of String)
+        Dim shown As New List(Of String)
+        Do While frm.cmdStepsToCompletion.Enabled
+            frm.cmdOneStep.PerformClick()
+            shown.Add(frm.txtSolution.Text)
+        Loop
+        Return shown
+    End Function
+
     Function Squares(ByVal frm As frmRubiks) As Button()
         Return CType(Member(frm, "m_ButtonArray"), Button())
     End Function
