@@ -41,11 +41,12 @@ Friend Module Ui
     End Function
 
     Private m_intAnswering As Integer
-    Private ReadOnly m_Claimed As New HashSet(Of Form)
+    Private ReadOnly m_Sightings As New Dictionary(Of Form, Integer)
 
     ''' <summary>
     ''' Runs action; each modal window that opens meanwhile gets the next answer, or is closed when
-    ''' none is left. An Answer called from an answer takes over until it returns. Returns the
+    ''' none is left. A window is answered on the second tick that sees it, once its modal loop
+    ''' runs. An Answer called from an answer takes over until it returns. Returns the
     ''' windows in the order they opened.
     ''' </summary>
     Function Answer(ByVal action As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of Form)
@@ -57,9 +58,15 @@ Friend Module Ui
         timer.Interval = 50
         AddHandler timer.Tick, Sub()
                                    If level <> m_intAnswering Then Return
-                                   m_Claimed.RemoveWhere(Function(shown) Not shown.Visible)
+                                   For Each gone As Form In m_Sightings.Keys.Where(Function(shown) Not shown.Visible).ToList()
+                                       m_Sightings.Remove(gone)
+                                   Next
                                    For Each frm As Form In Application.OpenForms
-                                       If frm.Modal AndAlso frm.Visible AndAlso m_Claimed.Add(frm) Then
+                                       If Not frm.Modal OrElse Not frm.Visible Then Continue For
+                                       Dim count As Integer = 0
+                                       m_Sightings.TryGetValue(frm, count)
+                                       m_Sightings(frm) = count + 1
+                                       If count = 1 Then
                                            seen.Add(frm)
                                            Dim reply As Action(Of Form) = If(pending.Count > 0, pending.Dequeue(), AddressOf Cancel)
                                            frm.BeginInvoke(New Action(Sub()
@@ -99,11 +106,16 @@ Friend Module Ui
         Return CStr(Member(frm, "msgbox_text"))
     End Function
 
-    ''' <summary>Answers a file dialog of Mono by typing the path and pressing Open or Save.</summary>
+    ''' <summary>
+    ''' Answers a file dialog of Mono by typing the path and pressing Open or Save. Mono's dialog
+    ''' first opens in the Desktop folder and refuses any path while that folder is missing, so it
+    ''' is made here.
+    ''' </summary>
     Function ChooseFile(ByVal dialog As FileDialog, ByVal path As String) As Action(Of Form)
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Return Sub(frm As Form)
                    CType(Member(dialog, "fileNameComboBox"), ComboBox).Text = path
-                   CType(Member(dialog, "openSaveButton"), Button).PerformClick()
+                   Click(CType(Member(dialog, "openSaveButton"), Button))
                End Sub
     End Function
 
