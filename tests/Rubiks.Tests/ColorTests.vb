@@ -128,8 +128,9 @@ Public Class ColorTests
                        Ui.Menu(frm, "mnuSideShow" & Ui.Faces(side)).PerformClick()
                        For square As Short = 0 To MAX_SQUARE_INDEX
                            Dim code As Short = real(side)(square).ColorIndex
+                           Dim button As Button = Ui.Squares(frm)(square)
                            If Ui.Cube(frm)(side)(square).ColorIndex <> code Then
-                               Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(square)), Pick(code))
+                               Ui.Answer(Sub() Ui.MouseDown(button), Pick(code))
                            End If
                        Next
                    Next

@@ -20,9 +20,7 @@ Public Class FileTests
                    Dim layout() As Short = Ui.Layout(Ui.Cube(frm))
                    Dim first As String = IO.Path.Combine(folder, "first.cub")
                    Ui.Answer(Sub() frm.mnuFileSaveConfiguration.PerformClick(), Ui.ChooseFile(Dialog(frm, "dlgSave"), first))
-                   Dim bytes() As Byte = IO.File.ReadAllBytes(first)
-                   Assert.Equal(108, bytes.Length)
-                   Assert.Equal(layout, Enumerable.Range(0, 54).Select(Function(i) BitConverter.ToInt16(bytes, i * 2)).ToArray())
+                   Assert.Equal(layout, Ui.CubFile(first))
 
                    frm.mnuFileNewConfiguration.PerformClick()
                    Ui.Answer(Sub() Ui.Toolbar(frm, 0), Ui.ChooseFile(Dialog(frm, "dlgOpen"), first))

@@ -29,9 +29,7 @@ Public Class SolveTests
                    Ui.Scramble(frm, 5, 20)
                    Dim layout() As Short = Ui.Layout(Ui.Cube(frm))
                    Assert.Empty(Ui.Solve(frm))
-                   Dim bytes() As Byte = IO.File.ReadAllBytes(saved)
-                   Assert.Equal(layout, Enumerable.Range(0, 54).Select(Function(i) BitConverter.ToInt16(bytes, i * 2)).ToArray())
-                   Assert.Equal(108, bytes.Length)
+                   Assert.Equal(layout, Ui.CubFile(saved))
                    frm.Close()
                End Sub)
     End Sub

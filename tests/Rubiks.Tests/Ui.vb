@@ -175,6 +175,13 @@ Friend Module Ui
         Return codes.ToArray()
     End Function
 
+    ''' <summary>The colour codes a .cub file holds: 108 bytes, one Int16 a square.</summary>
+    Function CubFile(ByVal path As String) As Short()
+        Dim bytes() As Byte = IO.File.ReadAllBytes(path)
+        Assert.Equal(108, bytes.Length)
+        Return Enumerable.Range(0, 54).Select(Function(i) BitConverter.ToInt16(bytes, i * 2)).ToArray()
+    End Function
+
     Function Solved(ByVal cube As clsCube) As Boolean
         For side As Short = 0 To MAX_SIDE_INDEX
             For square As Short = 0 To MAX_SQUARE_INDEX
