@@ -93,6 +93,10 @@ Public Class frmSolutionSteps
         Dim FntTitleFont As Font
         Dim SS As SizeF
 
+        ' Mono places text at page units (1/100 in) taken as points (1/72 in), so past 72% of the
+        ' page it falls off; scale by 72/100. Set, not added to: Mono reuses the Graphics per page.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
+
         strTitle = "Page " & m_intPage
         StrToPrint = ("Rubiks - " & Me.Text)
         fltXpos = 0

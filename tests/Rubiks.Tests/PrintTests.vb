@@ -1,12 +1,10 @@
 ''' <summary>
 ''' Needs the stand-in printer of stubs/pdf-printer.sh: pages printed land as PDF files under ~/PDF
-''' and are read back with pdftotext. Mono draws the page's hundredths of an inch as points, so
-''' what lies right of or below 72% of the page ("Page N", line ends and the foot of each column)
-''' is cut off at the page edge; the steps are checked as far as they show.
+''' and are read back with pdftotext, one page a form feed.
 ''' </summary>
 Public Class PrintTests
     <Fact>
-    Public Sub PrintGivesTheNumberedStepsUnderTheWindowsTitle()
+    Public Sub PrintGivesEveryNumberedStepWholeOnNumberedPages()
         Ui.Run(Sub()
                    Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
                    Dim before As Integer = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "*.pdf").Length, 0)
@@ -35,19 +33,16 @@ Public Class PrintTests
                    Next
                    Assert.NotNull(pdf)
                    Threading.Thread.Sleep(500)
-                   Dim text As String = PdfText(pdf)
-                   Assert.Contains("Rubiks - Steps to Completion", text)
-                   Dim printed As Integer = 0
-                   For Each line As String In text.Split(ControlChars.Lf)
-                       Dim dot As Integer = line.IndexOf(". ")
-                       Dim number As Integer
-                       If dot < 1 OrElse Not Integer.TryParse(line.Substring(0, dot), number) Then Continue For
-                       If printed = 0 Then Assert.Equal(1, number)
-                       Assert.True(number > printed, "steps printed in the window's order")
-                       Assert.StartsWith(line, number & ". " & listed(number - 1))
-                       printed = number
+                   Dim pages() As String = PdfText(pdf).Split({ControlChars.FormFeed}, StringSplitOptions.RemoveEmptyEntries)
+                   Assert.True(pages.Length > 1, "a list longer than two columns goes on to page 2")
+                   Dim printed As New List(Of String)
+                   For page As Integer = 1 To pages.Length
+                       Dim lines() As String = pages(page - 1).Split(ControlChars.Lf)
+                       Assert.Contains("Rubiks - Steps to Completion", lines)
+                       Assert.Contains("Page " & page, lines)
+                       printed.AddRange(lines.Where(Function(line) line.Contains(". ")))
                    Next
-                   Assert.True(printed > 60, "the second column printed")
+                   Assert.Equal(listed.Select(Function(text, i) (i + 1) & ". " & text), printed)
                End Sub)
     End Sub
 
