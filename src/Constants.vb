@@ -21,10 +21,10 @@ Public Class Constants
     ''' <summary>
     ''' Each COLOR_VALUEn is the display value for COLORn, paired only by the shared suffix.
     ''' </summary>
-    Public Shared COLOR_VALUE1 As Integer = &HC00000
+    Public Shared COLOR_VALUE1 As Integer = &HFF
     Public Shared COLOR_VALUE2 As Integer = &HFFFFFF
-    Public Shared COLOR_VALUE3 As Integer = &H80FF
-    Public Shared COLOR_VALUE4 As Integer = &HFF
+    Public Shared COLOR_VALUE3 As Integer = &HC00000
+    Public Shared COLOR_VALUE4 As Integer = &H80FF
     Public Shared COLOR_VALUE5 As Integer = &HC000
     Public Shared COLOR_VALUE6 As Integer = &HFFFF
 

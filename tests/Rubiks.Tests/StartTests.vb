@@ -10,6 +10,7 @@ Public Class StartTests
                    Assert.Equal("Bottom", frm.lblSouth.Text)
                    For Each btn As Button In Ui.Squares(frm)
                        Assert.Equal(ColorTranslator.FromOle(COLOR_VALUE3).ToArgb(), btn.BackColor.ToArgb())
+                       Assert.Equal(Color.FromArgb(0, 0, &HC0).ToArgb(), btn.BackColor.ToArgb())
                    Next
                    frm.Close()
                End Sub)
