@@ -131,7 +131,8 @@ Partial Public Class frmRubiks
         If regKey Is Nothing Then
             Return defaultValue
         Else
-            Return CType(regKey.GetValue(name, defaultValue), Integer)
+            GetColorSetting = CType(regKey.GetValue(name, defaultValue), Integer)
+            regKey.Close()
         End If
     End Function
 
@@ -142,7 +143,8 @@ Partial Public Class frmRubiks
         If regKey Is Nothing Then
             Return defaultValue
         Else
-            Return CType(regKey.GetValue(name, defaultValue), String)
+            GetSetting = CType(regKey.GetValue(name, defaultValue), String)
+            regKey.Close()
         End If
     End Function
 
@@ -212,20 +214,28 @@ Partial Public Class frmRubiks
             L_fsMyStream = New System.IO.FileStream(L_strFileToOpen, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             L_binReader = New System.IO.BinaryReader(L_fsMyStream)
 
-            'Read the entire configuration file and save color
-            'configuration into cube object defined on current side
-            For L_intSide = 0 To MAX_SIDE_INDEX
-                For L_intSquare = 0 To MAX_SQUARE_INDEX
-                    ' A file shorter than expected makes ReadInt16 throw EndOfStreamException. By
-                    ' then the squares already read have been overwritten.
-                    L_intColorIndex = L_binReader.ReadInt16()
-                    m_cubRubiks.Item(L_intSide).Item(L_intSquare).ColorIndex = L_intColorIndex
-                Next L_intSquare
-            Next L_intSide
-
-            'Close file
-            L_fsMyStream.Close()  'Close output stream
-            L_binReader.Close()  'Close file
+            ' The squares are read into a new cube, which replaces the shown one only once every
+            ' code has been read and names a colour. A short file (EndOfStreamException) or a code
+            ' outside the colours leaves the cube as it was.
+            Dim L_cubRead As New clsCube()
+            Try
+                'Read the entire configuration file and save color
+                'configuration into cube object defined on current side
+                For L_intSide = 0 To MAX_SIDE_INDEX
+                    For L_intSquare = 0 To MAX_SQUARE_INDEX
+                        L_intColorIndex = L_binReader.ReadInt16()
+                        If L_intColorIndex < 0 Or L_intColorIndex > MAX_COLOR_INDEX Then Throw New System.IO.InvalidDataException()
+                        L_cubRead.Item(L_intSide).Item(L_intSquare).ColorIndex = L_intColorIndex
+                    Next L_intSquare
+                Next L_intSide
+                m_cubRubiks = L_cubRead
+            Catch ex As Exception
+                Call MessageBox.Show("Invalid Cube File", "Rubiks", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Finally
+                'Close file
+                L_fsMyStream.Close()  'Close output stream
+                L_binReader.Close()  'Close file
+            End Try
 
             Call RefreshForm()
         End If
@@ -953,7 +963,8 @@ Partial Public Class frmRubiks
     End Sub
 
     Public Sub mnuFileExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileExit.Click
-        End
+        ' Closing, not End, so frmRubiks_Closed still saves the settings.
+        Me.Close()
     End Sub
 
     Public Sub mnuFileNewConfiguration_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileNewConfiguration.Click

@@ -39,12 +39,34 @@ Public Class FileTests
     End Sub
 
     <Fact>
-    Public Sub TheLastFolderIsKeptAfterRestart()
+    Public Sub OpeningAShortFileOrOneWithAnUnknownColourWarnsAndKeepsTheCube()
+        Ui.Run(Sub()
+                   Dim folder As String = NewFolder()
+                   Dim frm As frmRubiks = Ui.StartMain()
+                   Ui.Scramble(frm, 23, 20)
+                   Dim layout() As Short = Ui.Layout(Ui.Cube(frm))
+                   Dim bad As New Dictionary(Of String, Byte())
+                   bad("short.cub") = New Byte(9) {}
+                   bad("unknown.cub") = Enumerable.Repeat(CByte(9), 108).ToArray()
+                   For Each file As KeyValuePair(Of String, Byte()) In bad
+                       Dim path As String = IO.Path.Combine(folder, file.Key)
+                       IO.File.WriteAllBytes(path, file.Value)
+                       Dim shown As List(Of Form) = Ui.Answer(Sub() frm.mnuFileOpenConfiguration.PerformClick(), Ui.ChooseFile(Dialog(frm, "dlgOpen"), path))
+                       Assert.Equal("Invalid Cube File", Ui.MessageText(shown(1)))
+                       Assert.Equal(layout, Ui.Layout(Ui.Cube(frm)))
+                   Next
+                   frm.Close()
+                   IO.Directory.Delete(folder, True)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheLastFolderIsKeptAfterFileExitAndRestart()
         Ui.Run(Sub()
                    Dim folder As String = NewFolder()
                    Dim frm As frmRubiks = Ui.StartMain()
                    Ui.Answer(Sub() frm.mnuFileSaveConfiguration.PerformClick(), Ui.ChooseFile(Dialog(frm, "dlgSave"), IO.Path.Combine(folder, "a.cub")))
-                   frm.Close()
+                   frm.mnuFileExit.PerformClick()
 
                    frm = Ui.StartMain()
                    Dim initial As String = Nothing
