@@ -573,7 +573,7 @@ Orient_Corners:
         Dim strPattern As String
         Dim boolBottomReady As Boolean
 
-        PlaceBottomEdges()
+        If (Not PlaceBottomEdges()) Then Return False
 
         strPattern = GetBottomEdgePattern()
         blnOKToContinue = True
@@ -1870,9 +1870,10 @@ Orient_Corners:
     ''' FixBottomMiddleEdges. A slot counts as filled when the side colour is at that side's SOUTH
     ''' square, or the bottom colour is at the matching bottom square. The inner loop runs until the
     ''' front edge is placed. If another edge is already home, the whole cube is turned to bring it
-    ''' to the front; otherwise OrientBottomEdges cycles the edges.
+    ''' to the front; otherwise OrientBottomEdges cycles the edges. It returns False when only back
+    ''' and right are exchanged, which no turn can fix: the squares were set up wrongly.
     ''' </summary>
-    Private Sub PlaceBottomEdges()
+    Private Function PlaceBottomEdges() As Boolean
         Dim locFrontBottom As Location
         Dim locLeftBottom As Location
         Dim locBackBottom As Location
@@ -1940,6 +1941,8 @@ Orient_Corners:
                 OrientBottomEdges(OrientForward)
             ElseIf ((locLeftBottom.Side = RIGHT_SIDE And locLeftBottom.Square = SOUTH_SQUARE) Or (locLeftBottom.Side = Constants.BOTTOM_SIDE And locLeftBottom.Square = Constants.EAST_SQUARE)) Then
                 OrientBottomEdges(OrientReverse)
+            ElseIf (Not ((locBackBottom.Side = BACK_SIDE And locBackBottom.Square = SOUTH_SQUARE) Or (locBackBottom.Side = BOTTOM_SIDE And locBackBottom.Square = SOUTH_SQUARE))) Then
+                Return False
             End If
             SetSideColors()
             locFrontBottom = GetMiddleEdgePosition(intFrontColorIndex, intBottomColorIndex)
@@ -1947,7 +1950,8 @@ Orient_Corners:
             locBackBottom = GetMiddleEdgePosition(intBackColorIndex, intBottomColorIndex)
             locRightBottom = GetMiddleEdgePosition(intRightColorIndex, intBottomColorIndex)
         End While
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' Must run after every whole-cube turn. Every helper that names sides through these colour
     ''' fields reads them, and a turn changes which colour sits at each centre.

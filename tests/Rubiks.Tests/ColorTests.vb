@@ -113,10 +113,10 @@ Public Class ColorTests
 
     ''' <summary>
     ''' A real cube's layout, entered square by square, is solved; the same layout with one corner
-    ''' square changed is refused.
+    ''' square changed is refused, and so is a solved cube with two edges exchanged.
     ''' </summary>
     <Fact>
-    Public Sub LayoutEnteredBySquaresIsSolvedAndABadCornerIsRefused()
+    Public Sub LayoutEnteredBySquaresIsSolvedAndBadLayoutsAreRefused()
         Ui.Run(Sub()
                    Dim real As New clsCube()
                    real(FRONT_SIDE).RotateClockwise()
@@ -144,6 +144,12 @@ Public Class ColorTests
                    Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(NORTHWEST_SQUARE)), Pick(COLOR4))
                    Assert.Equal({"Invalid Cube Configuration"}, Ui.Solve(frm))
                    Assert.True(frm.mnuCubeSolve.Enabled)
+
+                   frm.mnuFileNewConfiguration.PerformClick()
+                   Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(NORTH_SQUARE)), Pick(COLOR6))
+                   frm.mnuSideShowRight.PerformClick()
+                   Ui.Answer(Sub() Ui.MouseDown(Ui.Squares(frm)(NORTH_SQUARE)), Pick(COLOR3))
+                   Assert.Equal({"Invalid Cube Configuration"}, Ui.Solve(frm))
                    frm.Close()
                End Sub)
     End Sub
