@@ -228,7 +228,6 @@ Public Class clsSolver
     Private Function FixBottomCorners() As Boolean
         Dim blnOKToRotate As Boolean
         Dim locTemp As Location
-        Dim strNewCornerPattern As String
         Dim strCornerPattern As String = "000"
 
 
@@ -571,7 +570,6 @@ Orient_Corners:
     Private Function FixBottomMiddleEdges() As Boolean
         Dim blnOKToContinue As Boolean
         Dim strPattern As String
-        Dim boolBottomReady As Boolean
 
         If (Not PlaceBottomEdges()) Then Return False
 
@@ -1547,20 +1545,16 @@ Orient_Corners:
         Return strPattern
     End Function
     ''' <summary>
-    ''' Short.Equals(Object) returns True only for a boxed Short of equal value. An equal value
-    ''' boxed as any other type gives False, so intColor must carry a Short. Found stays False when
-    ''' no centre has the colour.
+    ''' Found stays False when no centre has the colour.
     ''' </summary>
-    Private Function GetCenterPosition(ByVal intColor As Object) As Location
+    Private Function GetCenterPosition(ByVal intColor As Short) As Location
         Dim intSide As Short
         Dim locReturnValue As New Location
-        Dim cs As Short
 
         locReturnValue.Found = False
 
         For intSide = 0 To MAX_SIDE_INDEX
-            cs = cubTemp(intSide)(CENTER_SQUARE).ColorIndex
-            If (cs.Equals(intColor)) Then
+            If (cubTemp(intSide)(CENTER_SQUARE).ColorIndex = intColor) Then
                 locReturnValue.Side = intSide
                 locReturnValue.Square = CENTER_SQUARE
                 locReturnValue.Found = True
