@@ -46,7 +46,7 @@ Public Class frmDefineColors
 		intThisIndex = CShort(strPictureBoxName.Substring(strPictureBoxName.Length - 1))
 		
 		If dlgColor.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-			For intColorIndex = 0 To MAX_SIDE_INDEX Step 1
+			For intColorIndex = 0 To MAX_COLOR_INDEX Step 1
 				' Colours are compared as OLE integers so a named colour matches an unnamed one
 				' with the same RGB. The clicked swatch is checked too, so picking its current
 				' colour again is rejected.
@@ -73,8 +73,7 @@ Public Class frmDefineColors
 	Private Sub frmDefineColors_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim intX As Integer
 		Dim intY As Integer
-		Dim intWidth As Integer
-		Dim intHeight As Integer
+		Dim intIndex As Integer
 		
 		' Centres the form on the primary screen, overriding the manual start position. A width of
 		' 1024 minus 205 gives 409.5, stored as 410.
@@ -83,10 +82,10 @@ Public Class frmDefineColors
 		
 		MyBase.Location = New System.Drawing.Point(intX, intY)
 		
-		For intWidth = 0 To MAX_COLOR_INDEX Step 1
-			ToolTip1.SetToolTip(m_PictureBoxArray(intWidth), "Click to change color")
-			AddHandler m_PictureBoxArray(intWidth).Click, AddressOf PickColorClick
-		Next intWidth
+		For intIndex = 0 To MAX_COLOR_INDEX Step 1
+			ToolTip1.SetToolTip(m_PictureBoxArray(intIndex), "Click to change color")
+			AddHandler m_PictureBoxArray(intIndex).Click, AddressOf PickColorClick
+		Next intIndex
 	End Sub
 	
 End Class

@@ -44,13 +44,13 @@ Friend Class frmPickColor
 
 	Private Sub PickColorClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim intIndex As Short
-        Dim varName As String
+        Dim strName As String
 
         With CType(sender, PictureBox)
-            varName = .Name
+            strName = .Name
             ' The swatch number is read from the last character of the control name, so each
             ' swatch name must end in one digit matching its array slot.
-            intIndex = varName.Substring(varName.Length - 1)
+            intIndex = strName.Substring(strName.Length - 1)
             picCurrentColor.BackColor = m_PictureBoxArray(intIndex).BackColor
             ' A single click only records a pending choice. Index changes only on OK or a
             ' double-click, so Cancel leaves it as it was.
@@ -61,11 +61,11 @@ Friend Class frmPickColor
 
     Private Sub PickColorDoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim intIndex As Short
-        Dim varName As String
+        Dim strName As String
 
         With CType(sender, PictureBox)
-            varName = .Name
-            intIndex = varName.Substring(varName.Length - 1)
+            strName = .Name
+            intIndex = strName.Substring(strName.Length - 1)
             picCurrentColor.BackColor = m_PictureBoxArray(intIndex).BackColor
             m_intIndex = intIndex
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
