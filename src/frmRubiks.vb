@@ -683,15 +683,15 @@ Partial Public Class frmRubiks
     ''' <summary>
     ''' Old colours found under "VB and VBA Program Settings\Rubiks\Colors" are read once and that
     ''' whole tree is then deleted. They reach the current key only when frmRubiks_Closed writes
-    ''' them. blnOldSavesFound is True when no old colours were read, and only then are the current
+    ''' them. blnOldSavesMissing is True when no old colours were read, and only then are the current
     ''' key or the built-in defaults used.
     ''' </summary>
     Private Sub frmRubiks_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         'Note the color strings below are in OLE color value format,
         'NOT RGB color format
 
-        Dim RGB(5) As Integer
-        Dim blnOldSavesFound As Boolean = False
+        Dim lngOldColor(MAX_COLOR_INDEX) As Integer
+        Dim blnOldSavesMissing As Boolean = False
         Dim intButton As Short
         Dim L_RegKey, L_RegColorKey As RegistryKey
         Dim L_strOldKeyString As String
@@ -706,24 +706,24 @@ Partial Public Class frmRubiks
 
             If L_RegColorKey IsNot Nothing Then
                 'Obtain the old color settings
-                RGB(COLOR1) = CInt(L_RegColorKey.GetValue("Color1", COLOR_VALUE1))
-                RGB(COLOR2) = CInt(L_RegColorKey.GetValue("Color2", COLOR_VALUE2))
-                RGB(COLOR3) = CInt(L_RegColorKey.GetValue("Color3", COLOR_VALUE3))
-                RGB(COLOR4) = CInt(L_RegColorKey.GetValue("Color4", COLOR_VALUE4))
-                RGB(COLOR5) = CInt(L_RegColorKey.GetValue("Color5", COLOR_VALUE5))
-                RGB(COLOR6) = CInt(L_RegColorKey.GetValue("Color6", COLOR_VALUE6))
+                lngOldColor(COLOR1) = CInt(L_RegColorKey.GetValue("Color1", COLOR_VALUE1))
+                lngOldColor(COLOR2) = CInt(L_RegColorKey.GetValue("Color2", COLOR_VALUE2))
+                lngOldColor(COLOR3) = CInt(L_RegColorKey.GetValue("Color3", COLOR_VALUE3))
+                lngOldColor(COLOR4) = CInt(L_RegColorKey.GetValue("Color4", COLOR_VALUE4))
+                lngOldColor(COLOR5) = CInt(L_RegColorKey.GetValue("Color5", COLOR_VALUE5))
+                lngOldColor(COLOR6) = CInt(L_RegColorKey.GetValue("Color6", COLOR_VALUE6))
 
                 ' Each ColorValueN falls back to the older ColorN entry, which in turn falls back
                 ' to the built-in COLOR_VALUEn.
-                m_lngColor(COLOR1) = CInt(L_RegColorKey.GetValue("ColorValue1", RGB(COLOR1)))
-                m_lngColor(COLOR2) = CInt(L_RegColorKey.GetValue("ColorValue2", RGB(COLOR2)))
-                m_lngColor(COLOR3) = CInt(L_RegColorKey.GetValue("ColorValue3", RGB(COLOR3)))
-                m_lngColor(COLOR4) = CInt(L_RegColorKey.GetValue("ColorValue4", RGB(COLOR4)))
-                m_lngColor(COLOR5) = CInt(L_RegColorKey.GetValue("ColorValue5", RGB(COLOR5)))
-                m_lngColor(COLOR6) = CInt(L_RegColorKey.GetValue("ColorValue6", RGB(COLOR6)))
+                m_lngColor(COLOR1) = CInt(L_RegColorKey.GetValue("ColorValue1", lngOldColor(COLOR1)))
+                m_lngColor(COLOR2) = CInt(L_RegColorKey.GetValue("ColorValue2", lngOldColor(COLOR2)))
+                m_lngColor(COLOR3) = CInt(L_RegColorKey.GetValue("ColorValue3", lngOldColor(COLOR3)))
+                m_lngColor(COLOR4) = CInt(L_RegColorKey.GetValue("ColorValue4", lngOldColor(COLOR4)))
+                m_lngColor(COLOR5) = CInt(L_RegColorKey.GetValue("ColorValue5", lngOldColor(COLOR5)))
+                m_lngColor(COLOR6) = CInt(L_RegColorKey.GetValue("ColorValue6", lngOldColor(COLOR6)))
             Else
                 'Obtain default color settings
-                blnOldSavesFound = True
+                blnOldSavesMissing = True
             End If
 
             'Now erase the old registry subkey and tree
@@ -737,10 +737,10 @@ Partial Public Class frmRubiks
             End If
         Else
             'Obtain default color settings
-            blnOldSavesFound = True
+            blnOldSavesMissing = True
         End If
 
-        If blnOldSavesFound Then
+        If blnOldSavesMissing Then
             'Obtain default color settings
             m_lngColor(COLOR1) = GetColorSetting("ColorValue1", COLOR_VALUE1)
             m_lngColor(COLOR2) = GetColorSetting("ColorValue2", COLOR_VALUE2)
