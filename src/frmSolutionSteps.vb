@@ -60,20 +60,20 @@ Public Class frmSolutionSteps
     End Sub
 
     Private Sub frmSolutionSteps_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim intScreenWidth As Integer
-        Dim intScreenHeight As Integer
+        Dim intX As Integer
+        Dim intY As Integer
 
         ' The / gives a Double that is rounded back to Integer, e.g. (1920 - 375) / 2 = 772.5
         ' becomes 772.
-        intScreenWidth = (Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2
-        intScreenHeight = (Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2
-        Me.Location = New System.Drawing.Point(intScreenWidth, intScreenHeight)
+        intX = (Screen.PrimaryScreen.Bounds.Width - Me.Width) / 2
+        intY = (Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2
+        Me.Location = New System.Drawing.Point(intX, intY)
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim blnReached As Boolean = False
         Dim fltYpos As Single
-        Dim lineCount As Integer = 1
+        Dim intColumn As Integer = 1
 
         Dim fltLeftMargin As Single = e.MarginBounds.Left
         Dim fltRightMargin As Single = e.MarginBounds.Right
@@ -82,22 +82,21 @@ Public Class frmSolutionSteps
         Dim fltStartMargin As Single
 
         Dim StrToPrint As String
-        Dim strTitle As String
+        Dim strPageNumber As String
 
         Dim fltXpos As Single
-        Dim fltSizeXpos As Single
+        Dim fltTextWidth As Single
         Dim fltLinespace As Single
         Dim fltTitleSpace As Single
 
         Dim FntPrintFont As Font
         Dim FntTitleFont As Font
-        Dim SS As SizeF
 
         ' Mono places text at page units (1/100 in) taken as points (1/72 in), so past 72% of the
         ' page it falls off; scale by 72/100. Set, not added to: Mono reuses the Graphics per page.
         If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
 
-        strTitle = "Page " & m_intPage
+        strPageNumber = "Page " & m_intPage
         StrToPrint = ("Rubiks - " & Me.Text)
         fltXpos = 0
         fltYpos = 0
@@ -108,15 +107,13 @@ Public Class frmSolutionSteps
         ' The header sits one body line below the top edge of the page, not below the top margin.
         fltYpos = fltYpos + fltLinespace 'Incremental y shift
 
-        SS = e.Graphics.MeasureString(StrToPrint, FntTitleFont)
-        fltSizeXpos = SS.Width
-        fltXpos = fltLeftMargin + (((fltPageWidth) - fltSizeXpos) / 2)
+        fltTextWidth = e.Graphics.MeasureString(StrToPrint, FntTitleFont).Width
+        fltXpos = fltLeftMargin + (((fltPageWidth) - fltTextWidth) / 2)
         e.Graphics.DrawString(StrToPrint, FntTitleFont, Brushes.Black, fltXpos, fltYpos, New StringFormat)
 
-        SS = e.Graphics.MeasureString(strTitle, FntPrintFont)
-        fltSizeXpos = SS.Width
-        fltXpos = fltRightMargin - fltSizeXpos
-        e.Graphics.DrawString(strTitle, FntPrintFont, Brushes.Black, fltXpos, fltYpos, New StringFormat)
+        fltTextWidth = e.Graphics.MeasureString(strPageNumber, FntPrintFont).Width
+        fltXpos = fltRightMargin - fltTextWidth
+        e.Graphics.DrawString(strPageNumber, FntPrintFont, Brushes.Black, fltXpos, fltYpos, New StringFormat)
 
         fltXpos = fltLeftMargin
         ' Steps begin three title heights below the header, and each column restarts at this
@@ -127,13 +124,13 @@ Public Class frmSolutionSteps
             ' This check runs before the next line is read, so a line that does not fit is not
             ' consumed and starts the next column or page.
             If fltYpos + fltLinespace > fltBottomMargin Then 'If lines on page are at end of page 
-                ' lineCount counts columns, not lines; a page holds two.
-                If lineCount = 2 Then 'if have already printed 2 sets of lines for this page 
+                ' A page holds two columns.
+                If intColumn = 2 Then 'if have already printed 2 sets of lines for this page 
                     m_intPage = m_intPage + 1
                     e.HasMorePages = True
                     Exit Sub
                 Else 'End if have already printed 2 sets of lines for this page 
-                    lineCount = lineCount + 1 'Start printing 2nd column on page 
+                    intColumn = intColumn + 1 'Start printing 2nd column on page 
                     fltXpos = fltLeftMargin + (fltPageWidth / 2)
                     fltYpos = fltStartMargin 'Top of next column on page 
                 End If
